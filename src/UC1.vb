@@ -228,7 +228,7 @@ errHandler:
         End If
     End Sub
 
-    Private Sub cmdChooseHotkeys_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub cmdChooseHotkeys_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles cmdChooseHotkeys.MouseMove
         HandleMouseMove(cmdChooseHotkeys.Name)
     End Sub
 
@@ -1033,15 +1033,14 @@ errHandler:
 
     ''' <summary>
     ''' This appends one element to m_xmlContent and always returns True. Example: a value "Hi" CrLf
-    ''' "Bob" with asCdata becomes &lt;Title&gt;&lt;![CDATA[Hi&amp;CrLf;Bob followed by a CrLf and
-    ''' ]]&gt;&lt;/Title&gt;.
+    ''' "Bob" with asCdata becomes &lt;Title&gt;&lt;![CDATA[Hi&amp;CrLf;Bob]]&gt;&lt;/Title&gt;.
     ''' </summary>
     Private Function WriteToBackupFile(ByRef name_Renamed As String, ByRef value As String, Optional ByRef asCdata As Boolean = False) As Boolean
         Dim result As Boolean = True
         If asCdata Then
             Dim newvalue As String
             newvalue = Replace(value, vbCrLf, "&CrLf;")
-            m_xmlContent = m_xmlContent & "<" & name_Renamed & "><![CDATA[" & newvalue & vbCrLf & "]]></" & name_Renamed & ">" & vbCrLf
+            m_xmlContent = m_xmlContent & "<" & name_Renamed & "><![CDATA[" & newvalue & "]]></" & name_Renamed & ">" & vbCrLf
         Else
             m_xmlContent = m_xmlContent & "<" & name_Renamed & ">" & value & "</" & name_Renamed & ">" & vbCrLf
         End If

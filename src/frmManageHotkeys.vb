@@ -14,7 +14,7 @@ Partial Friend Class frmManageHotkeys
 
     ''' <summary>
     ''' Key names in the "QuickTextHotkeys" section under the app title; renaming one loses values
-    ''' already saved. ToolbarButtonWanted and HotKeyKeystroke are written as literals below.
+    ''' already saved. ToolbarButtonWanted and HotkeyKeystroke are written as literals below.
     ''' </summary>
     Private Const m_prefTitle As String = "Title"
     Private Const m_prefTextToInsert As String = "TextToInsert"
@@ -275,7 +275,7 @@ ErrHandler:
 
         Dim hotkeystring As String
 
-        hotkeystring = GetSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", "HotKeyKeystroke", "0")
+        hotkeystring = GetSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", "HotkeyKeystroke", "0")
 
         ' Replaces the localized text set by SetControlsWithLocalStrings with the stored keystroke
         ' text. The default "0" differs from the "F5" default used when OK checks for a change.
@@ -396,12 +396,12 @@ ErrHandler:
 
         ' Read before the save below so a changed hotkey can be detected. The notice with strings
         ' 40 and 41 shows only when the saved text differs.
-        preHotKeystring = GetSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", "HotKeyKeystroke", "F5")
+        preHotKeystring = GetSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", "HotkeyKeystroke", "F5")
 
         lastLineNumber = 12
 
         If m_hotkeyKeystroke IsNot Nothing Then
-            SaveSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", "HotKeyKeystroke", m_hotkeyKeystroke.ToString())
+            SaveSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", "HotkeyKeystroke", m_hotkeyKeystroke.ToString())
         End If
 
         lastLineNumber = 14
