@@ -877,14 +877,14 @@ errHandler:
                 ' "&CrLf;" is the marker WriteToBackupFile puts in place of line breaks inside
                 ' CDATA. The XML parser leaves it as literal text, so it is turned back into
                 ' vbCrLf here.
-                theText = Replace(childNode.InnerText, "&CrLf;", vbCrLf)
+                theText = childNode.InnerText.Replace("&CrLf;", vbCrLf)
                 SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", childNode.Name & a, theText)
                 childNode = Nothing
                 'get the backup Hotkey text
                 tmpLine = 38
                 childNode = theNode.ChildNodes(2)
                 WriteToLog("ReadSettingsFromXML", childNode.Name & a & ": " & childNode.InnerText)
-                theText = Replace(childNode.InnerText, "&CrLf;", vbCrLf)
+                theText = childNode.InnerText.Replace("&CrLf;", vbCrLf)
                 SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", childNode.Name & a, theText)
                 childNode = Nothing
                 'get the the backup Hotkey rtf if the file version is 4.1 for this entry
@@ -892,7 +892,7 @@ errHandler:
                     tmpLine = 40
                     childNode = theNode.ChildNodes(3)
                     WriteToLog("ReadSettingsFromXML", childNode.Name & a & ": " & childNode.InnerText)
-                    theText = Replace(childNode.InnerText, "&CrLf;", vbCrLf)
+                    theText = childNode.InnerText.Replace("&CrLf;", vbCrLf)
                     SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", childNode.Name & a, theText)
                     childNode = Nothing
                     'get the backup Hotkey font
@@ -907,7 +907,7 @@ errHandler:
                         SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", childNode.Name & a, theText)
                     Else
                         WriteToLog("ReadSettingsFromXML", childNode.Name & a & ": " & childNode.InnerText)
-                        theText = Replace(childNode.InnerText, "&CrLf;", vbCrLf)
+                        theText = childNode.InnerText.Replace("&CrLf;", vbCrLf)
                         SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", childNode.Name & a, theText)
                     End If
                     childNode = Nothing
@@ -915,7 +915,7 @@ errHandler:
                     tmpLine = 44
                     childNode = theNode.ChildNodes(5)
                     WriteToLog("ReadSettingsFromXML", childNode.Name & a & ": " & childNode.InnerText)
-                    theText = Replace(childNode.InnerText, "&CrLf;", vbCrLf)
+                    theText = childNode.InnerText.Replace("&CrLf;", vbCrLf)
                     SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", childNode.Name & a, theText)
                     childNode = Nothing
                     'get the backup Hotkey toolbar button setting
@@ -925,7 +925,7 @@ errHandler:
                     If theNode.ChildNodes.Count >= 7 Then
                         childNode = theNode.ChildNodes(6)
                         WriteToLog("ReadSettingsFromXML", childNode.Name & a & ": " & childNode.InnerText)
-                        theText = Replace(childNode.InnerText, "&CrLf;", vbCrLf)
+                        theText = childNode.InnerText.Replace("&CrLf;", vbCrLf)
                         SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", childNode.Name & a, theText)
                     End If
                     childNode = Nothing

@@ -561,7 +561,6 @@ ErrHandler:
 
         SetDirty()
 
-        fnt.Dispose()
         fnt = Nothing
 
         Exit Sub
@@ -600,7 +599,6 @@ ErrHandler:
 
         SetDirty()
 
-        fnt.Dispose()
         fnt = Nothing
 
         Exit Sub
@@ -639,7 +637,6 @@ ErrHandler:
 
         SetDirty()
 
-        fnt.Dispose()
         fnt = Nothing
 
         Exit Sub
@@ -677,7 +674,6 @@ ErrHandler:
 
         SetDirty()
 
-        fnt.Dispose()
         fnt = Nothing
 
         Exit Sub
@@ -726,7 +722,6 @@ ErrHandler:
         Me.rtfTextToInsert.SelectionLength = 0
         SetDirty()
 
-        previewFont.Dispose()
         previewFont = Nothing
     End Sub
 

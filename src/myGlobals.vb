@@ -8,11 +8,7 @@ Module MyGlobals
     Public Const m_section As String = "QuickTextHotkeys"
     Public Const m_friendlyName As String = "Quick Text Hotkeys"
 
-    ''' <summary>
-    ''' ByRef means the caller's string is changed too; after the call it no longer has its modifier
-    ''' prefixes.
-    ''' </summary>
-    Public Function ConvertToKeystroke(ByRef mySavedKeystroke As String) As HookLibrary.KeyStroke
+    Public Function ConvertToKeystroke(ByVal mySavedKeystroke As String) As HookLibrary.KeyStroke
         Dim knew As New HookLibrary.KeyStroke
         ' Break out the properties of the keystroke being saved
         knew.Alt = False

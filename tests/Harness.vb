@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports ElnetoInterfaceEngine
 Imports HookLibrary
 
@@ -52,6 +53,24 @@ Public MustInherit Class PageTest
     Protected ReadOnly Host As New TestHost
     Protected Page As UC1
     Private ReadOnly m_form As New Form
+    Private ReadOnly m_watchdog As New Timer With {.Interval = 1000}
+    Private m_lastOpen As New List(Of Form)
+    ''' <summary>
+    ''' The titles of windows that stayed open unanswered for a second; each test ends with none.
+    ''' </summary>
+    Private ReadOnly m_unanswered As New List(Of String)
+
+    Public Sub New()
+        AddHandler m_watchdog.Tick, Sub()
+                                        Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f IsNot m_form).ToList()
+                                        For Each stuck As Form In open.Intersect(m_lastOpen).ToList()
+                                            m_unanswered.Add(stuck.Text)
+                                            stuck.Close()
+                                        Next
+                                        m_lastOpen = open
+                                    End Sub
+        m_watchdog.Start()
+    End Sub
 
     Protected Shared Sub LaySettings(ParamArray namesAndValues As String())
         If GetAllSettings(AppTitle, "QuickTextHotkeys") IsNot Nothing Then
@@ -111,8 +130,9 @@ Public MustInherit Class PageTest
     ''' Once a window with this title is open, answers it from a timer on this thread, as a user
     ''' would, while the caller waits in the modal window.
     ''' </summary>
-    Protected Shared Sub WhenShown(ByVal title As String, ByVal answer As Action(Of Form))
+    Protected Sub WhenShown(ByVal title As String, ByVal answer As Action(Of Form))
         Dim timer As New Timer With {.Interval = 50}
+        AddHandler m_watchdog.Disposed, Sub() timer.Dispose()
         AddHandler timer.Tick, Sub()
                                    Dim shown As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = title AndAlso f.Visible)
                                    If shown IsNot Nothing Then
@@ -124,21 +144,48 @@ Public MustInherit Class PageTest
     End Sub
 
     ''' <summary>
-    ''' Presses the button with that caption in the window of that title, once it is shown.
+    ''' Presses the button with that caption in the window of that title, once it is shown, and
+    ''' in as many such windows as follow one another.
     ''' </summary>
-    Protected Shared Sub PressWhenShown(ByVal title As String, ByVal caption As String)
-        WhenShown(title, Sub(f) Press(f, caption))
+    Protected Sub PressWhenShown(ByVal title As String, ByVal caption As String, Optional ByVal times As Integer = 1)
+        WhenShown(title, Sub(f)
+                             If times > 1 Then
+                                 PressWhenShown(title, caption, times - 1)
+                             End If
+                             Press(f, caption)
+                         End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Answers the file dialog of that title as a user would: types the path over the offered file
+    ''' name and presses the button.
+    ''' </summary>
+    Protected Sub ChooseFileWhenShown(ByVal title As String, ByVal path As String, ByVal button As String)
+        WhenShown(title, Sub(f)
+                             AllControls(f).OfType(Of ComboBox)().First(Function(c) c.Text = "QuickTextHotkeys.xml").Text = path
+                             Press(f, button)
+                         End Sub)
     End Sub
 
     Protected Shared Sub Press(ByVal window As Form, ByVal caption As String)
         AllControls(window).OfType(Of Button)().First(Function(b) b.Text = caption).PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Raises a keyboard or mouse event on the control the way its own input handling does, for
+    ''' input that the display here cannot send.
+    ''' </summary>
+    Protected Shared Sub RaiseInput(ByVal target As Control, ByVal onEvent As String, ByVal args As EventArgs)
+        GetType(Control).GetMethod(onEvent, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {args})
+    End Sub
+
     Private Shared Function AllControls(ByVal root As Control) As IEnumerable(Of Control)
         Return root.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        m_watchdog.Dispose()
         m_form.Dispose()
+        Assert.Empty(m_unanswered)
     End Sub
 End Class
