@@ -15,7 +15,6 @@ Namespace C1.Win.C1Command
 
     <Flags>
     Public Enum ButtonLookFlags
-        [Default] = 0
         Text = 1
         Image = 2
     End Enum

@@ -23,8 +23,8 @@ Public Class BackupTests
     <Fact>
     Public Sub BackupWritesTheSettingsAndEveryEntry()
         LayEntries("Greeting", "Signature")
-        SaveSetting(AppTitle, "QuickTextHotkeys", "TextToInsert1", "Dear Sir," & vbCrLf & "Thanks")
-        SaveSetting(AppTitle, "QuickTextHotkeys", "EditHotKeyKeystroke", "Alt-F8")
+        Store("TextToInsert1", "Dear Sir," & vbCrLf & "Thanks")
+        Store("EditHotKeyKeystroke", "Alt-F8")
         ShowPage()
         ChooseFileWhenShown("Choose where to save the backup file", m_file, "Save")
         ClickOnSettingsTab("cmdBackup")
@@ -42,7 +42,7 @@ Public Class BackupTests
     <Fact>
     Public Sub RestorePutsTheFilesSettingsAndEntriesBack()
         LayEntries("Old")
-        SaveSetting(AppTitle, "QuickTextHotkeys", "ToolbarButtonWanted2", "True")
+        Store("ToolbarButtonWanted2", "True")
         ShowPage()
         PressWhenShown("Quick Text Hotkeys", "OK", 2)
         Restore("<FileVersion>4.1</FileVersion><EnableInspectorButton>0</EnableInspectorButton><EnableEditHotkey>1</EnableEditHotkey>" &

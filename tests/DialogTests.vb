@@ -60,8 +60,8 @@ Public Class DialogTests
     <Fact>
     Public Sub AdoptStoresClearAndAnEmptyRtf()
         LayEntries("A")
-        SaveSetting(AppTitle, "QuickTextHotkeys", "FontFamily1", "DejaVu Sans")
-        SaveSetting(AppTitle, "QuickTextHotkeys", "RTFToInsert1", "{\rtf1 {\b Hello}}")
+        Store("FontFamily1", "DejaVu Sans")
+        Store("RTFToInsert1", "{\rtf1 {\b Hello}}")
         ShowPage()
         SelectRow(1)
         WhenShown(DialogTitle, Sub(dialog)
@@ -99,7 +99,7 @@ Public Class DialogTests
     <Fact>
     Public Sub OkRefusesAnEmptyTextAndAnEmptyHotkey()
         LayEntries("A")
-        SaveSetting(AppTitle, "QuickTextHotkeys", "HotkeyKeystroke1", "")
+        Store("HotkeyKeystroke1", "")
         ShowPage()
         SelectRow(1)
         ' Mono's KeysConverter refuses the empty keystroke, which the dialog's load reports.
@@ -130,10 +130,10 @@ Public Class DialogTests
     <Fact>
     Public Sub AStoredFontAndColourComeBackIntoTheDialog()
         LayEntries("A")
-        SaveSetting(AppTitle, "QuickTextHotkeys", "FontFamily1", "DejaVu Sans")
-        SaveSetting(AppTitle, "QuickTextHotkeys", "FontSize1", "14")
-        SaveSetting(AppTitle, "QuickTextHotkeys", "FontStyle1", "3")
-        SaveSetting(AppTitle, "QuickTextHotkeys", "FontColor1", "#FF0000")
+        Store("FontFamily1", "DejaVu Sans")
+        Store("FontSize1", "14")
+        Store("FontStyle1", "3")
+        Store("FontColor1", "#FF0000")
         ShowPage()
         SelectRow(1)
         Dim shownFont As Font = Nothing, shownColour As Color

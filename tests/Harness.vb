@@ -77,7 +77,7 @@ Public MustInherit Class PageTest
             DeleteSetting(AppTitle, "QuickTextHotkeys")
         End If
         For i As Integer = 0 To namesAndValues.Length - 1 Step 2
-            SaveSetting(AppTitle, "QuickTextHotkeys", namesAndValues(i), namesAndValues(i + 1))
+            Store(namesAndValues(i), namesAndValues(i + 1))
         Next
     End Sub
 
@@ -87,10 +87,14 @@ Public MustInherit Class PageTest
     Protected Shared Sub LayEntries(ParamArray titles As String())
         LaySettings("HotkeyCount", CStr(titles.Length))
         For i As Integer = 1 To titles.Length
-            SaveSetting(AppTitle, "QuickTextHotkeys", "Title" & i, titles(i - 1))
-            SaveSetting(AppTitle, "QuickTextHotkeys", "TextToInsert" & i, "Text of " & titles(i - 1))
-            SaveSetting(AppTitle, "QuickTextHotkeys", "HotkeyKeystroke" & i, "F" & (i + 4))
+            Store("Title" & i, titles(i - 1))
+            Store("TextToInsert" & i, "Text of " & titles(i - 1))
+            Store("HotkeyKeystroke" & i, "F" & (i + 4))
         Next
+    End Sub
+
+    Protected Shared Sub Store(ByVal name As String, ByVal value As String)
+        SaveSetting(AppTitle, "QuickTextHotkeys", name, value)
     End Sub
 
     Protected Shared Function Setting(ByVal name As String) As String

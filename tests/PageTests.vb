@@ -74,7 +74,7 @@ Public Class PageTests
         Assert.False(Find(Of Button)(Page, "cmdAdd").Parent.Enabled)
         pageApi.Enabled = True
         Assert.True(Find(Of Button)(Page, "cmdAdd").Parent.Enabled)
-        SaveSetting(AppTitle, "QuickTextHotkeys", "UIEnabled", "False")
+        Store("UIEnabled", "False")
         pageApi.Enabled = True
         Assert.False(Find(Of Button)(Page, "cmdAdd").Parent.Enabled)
     End Sub
