@@ -51,7 +51,7 @@ Public Class DialogTests
         Click("cmdEdit")
         Assert.Equal("Bold / Regular / Italic / Italic, Underline / Italic, Underline, Strikeout", String.Join(" / ", styles))
         Dim rtf As String = Setting("RTFToInsert1")
-        Assert.Contains("\i", rtf)
+        Assert.Contains("\i ", rtf)
         Assert.Contains("\ul", rtf)
         Assert.Contains("\strike", rtf)
         Assert.NotEqual("Clear", Setting("FontFamily1"))
