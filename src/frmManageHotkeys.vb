@@ -134,24 +134,6 @@ ErrHandler:
         'Get our settings
         txtTitle.Text = GetSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", m_prefTitle, YSUtil_GetHelpForControl(m_langStrings, 37))
 
-        lastLineNumber = 5
-
-        Dim textrtf As String = GetSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", m_prefRTFToInsert, "")
-
-        lastLineNumber = 6
-
-        ' Stored RTF takes precedence because it keeps per-character formatting; a blank value
-        ' falls back to the plain-text setting, then language string 38.
-        If (textrtf.Trim() <> String.Empty) Then
-            rtfTextToInsert.Rtf = textrtf
-            lastLineNumber = 7
-        Else
-            textrtf = GetSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", m_prefTextToInsert, YSUtil_GetHelpForControl(m_langStrings, 38))
-            lastLineNumber = 8
-            rtfTextToInsert.Text = textrtf
-            lastLineNumber = 9
-        End If
-
         lastLineNumber = 10
 
         Dim strFontFamily As String
@@ -243,6 +225,25 @@ ErrHandler:
             Me.rtfTextToInsert.ForeColor = Color.Black
 
             lastLineNumber = 30
+        End If
+
+        ' Load the text after the font and colour: setting Font restyles all of the box's text.
+        lastLineNumber = 5
+
+        Dim textrtf As String = GetSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", m_prefRTFToInsert, "")
+
+        lastLineNumber = 6
+
+        ' Stored RTF takes precedence because it keeps per-character formatting; a blank value
+        ' falls back to the plain-text setting, then language string 38.
+        If (textrtf.Trim() <> String.Empty) Then
+            rtfTextToInsert.Rtf = textrtf
+            lastLineNumber = 7
+        Else
+            textrtf = GetSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", m_prefTextToInsert, YSUtil_GetHelpForControl(m_langStrings, 38))
+            lastLineNumber = 8
+            rtfTextToInsert.Text = textrtf
+            lastLineNumber = 9
         End If
 
         lastLineNumber = 32

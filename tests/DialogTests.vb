@@ -126,23 +126,28 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub AStoredFontAndColourComeBackIntoTheDialog()
+    Public Sub AStoredFontColourAndRtfStylesComeBackIntoTheDialog()
         LayEntries("A")
         Store("FontFamily1", "DejaVu Sans")
         Store("FontSize1", "14")
         Store("FontStyle1", "3")
         Store("FontColor1", "#FF0000")
+        Store("RTFToInsert1", "{\rtf1 {\ul Under} line}")
         ShowPage()
         SelectRow(1)
-        Dim shownFont As Font = Nothing, shownColour As Color
+        Dim shownFont As Font = Nothing, shownColour As Color, wordStyle As FontStyle
         WhenShown(DialogTitle, Sub(dialog)
                                    shownFont = TextBox(dialog).Font
                                    shownColour = TextBox(dialog).ForeColor
+                                   ' The stored RTF's own styles outlast the stored font.
+                                   TextBox(dialog).Select(0, 5)
+                                   wordStyle = TextBox(dialog).SelectionFont.Style
                                    Press(dialog, "Cancel")
                                End Sub)
         Click("cmdEdit")
         Assert.Equal(14.0F, shownFont.SizeInPoints)
         Assert.Equal(FontStyle.Bold Or FontStyle.Italic, shownFont.Style)
         Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), shownColour.ToArgb())
+        Assert.True(wordStyle.HasFlag(FontStyle.Underline))
     End Sub
 End Class
