@@ -764,7 +764,7 @@ errHandler:
         relevantVersion = ""
         newVersionFormat = False
         currentNodes = xmlDoc.GetElementsByTagName("FileVersion")
-        If Not (currentNodes Is Nothing) Then
+        If currentNodes.Count > 0 Then
             newVersionFormat = True
             relevantVersion = currentNodes.Item(0).InnerText
             WriteToLog("ReadSettingsFromXML", "FileVersion: " & relevantVersion)
@@ -858,7 +858,7 @@ errHandler:
                     childNode = theNode.ChildNodes(0)
                     WriteToLog("ReadSettingsFromXML", childNode.Name & a & ": " & childNode.InnerText)
                     ' In the old format the key code and the modifiers are two integer children,
-                    ' which ConvertToHotkey turns into one keystroke.
+                    ' which ConvertToHotkey turns into one keystroke; the title and text follow.
                     keystrokeKeyAsVal = CInt(childNode.InnerText)
                     childNode = Nothing
                     tmpLine = 34
@@ -868,11 +868,11 @@ errHandler:
                     childNode = Nothing
                     ' convert key char code and shift ctrl mods to a hotkey
                     aKeystroke = ConvertToHotkey(keystrokeKeyAsVal, keystrokeModsAsVal)
-                    SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", childNode.Name & a, aKeystroke.ToString)
+                    SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefHotkeyKeystroke & a, aKeystroke.ToString)
                 End If
                 'get the backup Hotkey Title
                 tmpLine = 36
-                childNode = theNode.ChildNodes(1)
+                childNode = theNode.ChildNodes(If(newVersionFormat, 1, 2))
                 WriteToLog("ReadSettingsFromXML", childNode.Name & a & ": " & childNode.InnerText)
                 ' "&CrLf;" is the marker WriteToBackupFile puts in place of line breaks inside
                 ' CDATA. The XML parser leaves it as literal text, so it is turned back into
@@ -882,7 +882,7 @@ errHandler:
                 childNode = Nothing
                 'get the backup Hotkey text
                 tmpLine = 38
-                childNode = theNode.ChildNodes(2)
+                childNode = theNode.ChildNodes(If(newVersionFormat, 2, 3))
                 WriteToLog("ReadSettingsFromXML", childNode.Name & a & ": " & childNode.InnerText)
                 theText = childNode.InnerText.Replace("&CrLf;", vbCrLf)
                 SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", childNode.Name & a, theText)

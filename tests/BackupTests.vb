@@ -60,6 +60,18 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub RestoreRebuildsTheKeystrokesOfAnOldBackupWithoutAVersion()
+        LaySettings()
+        ShowPage()
+        PressWhenShown("Quick Text Hotkeys", "OK", 2)
+        Restore("<EnableInspectorButton>1</EnableInspectorButton><EnableEditHotkey>1</EnableEditHotkey><EditHotKeyMods>6</EditHotKeyMods>" &
+                "<EditHotKeyValue>119</EditHotKeyValue><DateFormat>d/M/yy</DateFormat><TimeFormat>HH:mm</TimeFormat><HotkeyCount>1</HotkeyCount><Hotkeys>" &
+                "<Hotkey1><HotkeyValue>113</HotkeyValue><HotkeyMods>3</HotkeyMods><Title><![CDATA[Hello]]></Title><TextToInsert><![CDATA[Line 1&CrLf;Line 2]]></TextToInsert></Hotkey1></Hotkeys>")
+        Assert.Equal({"Ctrl-Shift-F8", "d/M/yy", "Alt-Ctrl-F2", "Hello", "Line 1" & vbCrLf & "Line 2"},
+                     {"EditHotKeyKeystroke", "DateFormat", "HotkeyKeystroke1", "Title1", "TextToInsert1"}.Select(AddressOf Setting))
+    End Sub
+
+    <Fact>
     Public Sub ARestoreFileWithoutEnableInspectorButtonIsReportedAndChangesNothing()
         LaySettings("DateFormat", "M/d/yy", "EnableEditHotkey", "0")
         ShowPage()
