@@ -210,7 +210,7 @@ errHandler:
         End If
         Exit Sub
 errHandler:
-        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxResult.Ok, "QuickTextHotkeys.cmdAdd_Click")
+        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "QuickTextHotkeys.cmdAdd_Click")
     End Sub
 
     ''' <summary>
@@ -324,7 +324,7 @@ errHandler:
         End If
         Exit Sub
 errHandler:
-        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxResult.Ok, "QuickTextHotkeys.cmdEdit_Click")
+        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "QuickTextHotkeys.cmdEdit_Click")
     End Sub
 
     ' Allows user to delete an entry
@@ -402,7 +402,7 @@ errHandler:
 
         Exit Sub
 errHandler:
-        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxResult.Ok, "QuickTextHotkeys.cmdDelete_Click")
+        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "QuickTextHotkeys.cmdDelete_Click")
     End Sub
 
     ''' <summary>
@@ -699,7 +699,7 @@ errHandler:
         End If
         Exit Sub
 errHandler:
-        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxResult.Ok, "QuickTextHotkeys.FillGrid")
+        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "QuickTextHotkeys.FillGrid")
     End Sub
 
     Private Sub cmdRestore_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRestore.Click
@@ -715,11 +715,13 @@ errHandler:
             reader.Close()
             didRead = ReadSettingsFromXML(theXML)
             WriteToLog("FetchSettingsFromNetworkLocation", "Read settings successfully: " & didRead, False)
-            MsgBox("Successfully restored settings.  Outlook must now be restarted.", , "Quick Text Hotkeys")
+            If didRead Then
+                MsgBox("Successfully restored settings.  Outlook must now be restarted.", , "Quick Text Hotkeys")
+            End If
         End If
         Exit Sub
 errHandler:
-        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxResult.Ok, "QuickTextHotkeys.cmdRestore_Click")
+        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "QuickTextHotkeys.cmdRestore_Click")
     End Sub
 
     ''' <summary>
@@ -939,7 +941,7 @@ errHandler:
         Return True
 errHandler:
         YSUtil_MsgBox("Error occurred at line " & tmpLine & ".  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "QuickTextHotkeys.ReadSettingsFromXML")
-        YSUtil_MsgBox("XML Contents:" & theXMLString, MsgBoxResult.Ok, "QuickTextHotkeys.ReadSettingsFromXML")
+        YSUtil_MsgBox("XML Contents:" & theXMLString, MsgBoxStyle.OkOnly, "QuickTextHotkeys.ReadSettingsFromXML")
     End Function
 
     Private Function FetchSettingsFromNetworkLocation() As String
@@ -1062,7 +1064,7 @@ errHandler:
 
         Return True
 errHandler:
-        YSUtil_MsgBox("Warning: Could not write to file '" & fullPathName & "'.  Reason: " & Err.Description, MsgBoxResult.Ok, "QuickTextHotkeys.WriteToXMLFile")
+        YSUtil_MsgBox("Warning: Could not write to file '" & fullPathName & "'.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "QuickTextHotkeys.WriteToXMLFile")
         Err.Clear()
     End Function
 
@@ -1137,7 +1139,7 @@ errHandler:
 
         Exit Sub
 errHandler:
-        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxResult.Ok, "QuickTextHotkeys.HandleMouseMove")
+        YSUtil_MsgBox("Error occurred.  Reason: " & Err.Description, MsgBoxStyle.OkOnly, "QuickTextHotkeys.HandleMouseMove")
     End Sub
 
     Private Sub SetControlsWithLocalStrings()

@@ -111,8 +111,8 @@ ErrHandler:
                                         & CStr(lastLineNumber) _
                                         & " Reason: " _
                                         & Err.Description
-        Dim reply As MsgBoxResult
-        reply = MsgBoxResult.Ok
+        Dim reply As MsgBoxStyle
+        reply = MsgBoxStyle.OkOnly
         YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.frmManagerHotKeys.cmdChooseHotkeys")
     End Sub
 
@@ -299,8 +299,8 @@ ErrHandler:
                                         & CStr(lastLineNumber) _
                                         & "  Reason: " _
                                         & Err.Description
-        Dim reply As MsgBoxResult
-        reply = MsgBoxResult.Ok
+        Dim reply As MsgBoxStyle
+        reply = MsgBoxStyle.OkOnly
         YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.frmManageKeys.FormLoad")
     End Sub
 
@@ -407,7 +407,7 @@ ErrHandler:
 
         lastLineNumber = 14
 
-        If (preHotKeystring <> m_hotkeyKeystroke.ToString()) Then
+        If m_hotkeyKeystroke IsNot Nothing AndAlso (preHotKeystring <> m_hotkeyKeystroke.ToString()) Then
             MsgBox(YSUtil_GetHelpForControl(m_langStrings, 40), 0, YSUtil_GetHelpForControl(m_langStrings, 41))
 
         End If
@@ -419,8 +419,8 @@ ErrHandler:
                                         & CStr(lastLineNumber) _
                                         & " Reason: " _
                                         & Err.Description
-        Dim reply As MsgBoxResult
-        reply = MsgBoxResult.Ok
+        Dim reply As MsgBoxStyle
+        reply = MsgBoxStyle.OkOnly
         YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.frmManageHotkeys.cmdOK")
 
     End Sub
@@ -526,8 +526,8 @@ ErrHandler:
 ErrHandler:
         Dim errMsg As String = "Error occurred.  Reason: " _
                                 & Err.Description
-        Dim reply As MsgBoxResult
-        reply = MsgBoxResult.Ok
+        Dim reply As MsgBoxStyle
+        reply = MsgBoxStyle.OkOnly
         YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.frmManageHotkeys.CmdFont")
     End Sub
 
@@ -569,8 +569,8 @@ ErrHandler:
 ErrHandler:
         Dim errMsg As String = "Error occurred.  Reason: " _
                                 & Err.Description
-        Dim reply As MsgBoxResult
-        reply = MsgBoxResult.Ok
+        Dim reply As MsgBoxStyle
+        reply = MsgBoxStyle.OkOnly
         YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.CmdItalic")
     End Sub
 
@@ -607,8 +607,8 @@ ErrHandler:
 ErrHandler:
         Dim errMsg As String = "Error occurred.  Reason: " _
                                 & Err.Description
-        Dim reply As MsgBoxResult
-        reply = MsgBoxResult.Ok
+        Dim reply As MsgBoxStyle
+        reply = MsgBoxStyle.OkOnly
         YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.CmdItalic")
     End Sub
 
@@ -645,8 +645,8 @@ ErrHandler:
 ErrHandler:
         Dim errMsg As String = "Error occurred.  Reason: " _
                                 & Err.Description
-        Dim reply As MsgBoxResult
-        reply = MsgBoxResult.Ok
+        Dim reply As MsgBoxStyle
+        reply = MsgBoxStyle.OkOnly
         YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.CmdUnderline")
     End Sub
 
@@ -682,8 +682,8 @@ ErrHandler:
 ErrHandler:
         Dim errMsg As String = "Error occurred.  Reason: " _
                                 & Err.Description
-        Dim reply As MsgBoxResult
-        reply = MsgBoxResult.Ok
+        Dim reply As MsgBoxStyle
+        reply = MsgBoxStyle.OkOnly
         YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.CmdStrikeOut")
     End Sub
 

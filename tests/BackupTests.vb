@@ -81,7 +81,6 @@ Public Class BackupTests
                                                                PressWhenShown("QuickTextHotkeys.ReadSettingsFromXML", "OK")
                                                                Press(f, "OK")
                                                            End Sub)
-        PressWhenShown("Quick Text Hotkeys", "OK")
         Restore("<FileVersion>4.1</FileVersion><EnableEditHotkey>1</EnableEditHotkey><DateFormat>d/M/yy</DateFormat>")
         Assert.Equal(1, reports)
         Assert.Equal({"M/d/yy", "0"}, {Setting("DateFormat"), Setting("EnableEditHotkey")})
