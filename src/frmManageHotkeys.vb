@@ -305,6 +305,10 @@ ErrHandler:
     End Sub
 
     Private Sub frmManageHotkeys_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' Closing the window any way but OK, its close box too, reports a cancel as Cancel does.
+        If Me.DialogResult <> DialogResult.OK Then
+            SaveSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", m_prefTitle, "Cancel")
+        End If
         m_host = Nothing
         m_langStrings = Nothing
     End Sub
@@ -412,7 +416,7 @@ ErrHandler:
 
         End If
 
-        Me.Close()
+        Me.DialogResult = DialogResult.OK
         Exit Sub
 ErrHandler:
         Dim errMsg As String = "Error occurred. lastLineNumber = " _

@@ -13,13 +13,16 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub CancelAndEscapeAddAndChangeNothing()
+    Public Sub CancelEscapeAndTheCloseBoxAddAndChangeNothing()
         LayEntries("A")
         ShowPage()
         WhenShown(DialogTitle, Sub(dialog)
                                    TextBox(dialog).Text = "Dropped"
                                    Press(dialog, "Cancel")
                                End Sub)
+        Click("cmdAdd")
+        ' The window's close box closes it as a user would.
+        WhenShown(DialogTitle, Sub(dialog) dialog.Close())
         Click("cmdAdd")
         SelectRow(1)
         WhenShown(DialogTitle, Sub(dialog)
