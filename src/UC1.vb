@@ -664,7 +664,7 @@ errHandler:
         Dim numRows As Integer = CType(GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefHotkeyCount, "0"), Integer)
 
         Dim a As Integer
-        Dim aaTitle As String
+        Dim theTitle As String
         Dim placementWanted As String
         Dim toolbarButtonWanted As Boolean
         Dim hotkeyKeystroke As String
@@ -677,13 +677,13 @@ errHandler:
 
             ' Read specific values for add-in that was set by user in EditHotkeys window
             hotkeyKeystroke = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefHotkeyKeystroke & a, "F5")
-            aaTitle = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefTitle & a, "Put Short Descriptive Title Here")
+            theTitle = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefTitle & a, "Put Short Descriptive Title Here")
             placementWanted = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefPlacementWanted & a, "Current Position")
             toolbarButtonWanted = CBool(GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefToolbarButtonWanted & a, "False"))
             theText = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefTextToInsert & a, "Place text to insert here")
-            WriteToLog("FillGrid", "Retrieving QTH entry #" & a & ": " & aaTitle)
+            WriteToLog("FillGrid", "Retrieving QTH entry #" & a & ": " & theTitle)
 
-            grdHotkeys.AddItem(a & vbTab & hotkeyKeystroke & vbTab & aaTitle & vbTab & placementWanted & vbTab & toolbarButtonWanted.ToString & vbTab & theText)
+            grdHotkeys.AddItem(a & vbTab & hotkeyKeystroke & vbTab & theTitle & vbTab & placementWanted & vbTab & toolbarButtonWanted.ToString & vbTab & theText)
         Next
 
         grdHotkeys.AutoSizeRows()
@@ -707,10 +707,10 @@ errHandler:
         Dim theXML As String
         Dim didRead As Boolean = False
         ' This holds the chosen file path, or "" if nothing was picked.
-        Dim presenterClass As String = FetchSettingsFromNetworkLocation()
-        If presenterClass <> "" Then
-            WriteToLog("FetchSettingsFromNetworkLocation", "Fetching file from " & presenterClass, False)
-            Dim reader As New System.IO.StreamReader(presenterClass)
+        Dim backupFilename As String = FetchSettingsFromNetworkLocation()
+        If backupFilename <> "" Then
+            WriteToLog("FetchSettingsFromNetworkLocation", "Fetching file from " & backupFilename, False)
+            Dim reader As New System.IO.StreamReader(backupFilename)
             theXML = reader.ReadToEnd
             reader.Close()
             didRead = ReadSettingsFromXML(theXML)
@@ -1037,14 +1037,14 @@ errHandler:
     ''' This appends one element to m_xmlContent and always returns True. Example: a value "Hi" CrLf
     ''' "Bob" with asCdata becomes &lt;Title&gt;&lt;![CDATA[Hi&amp;CrLf;Bob]]&gt;&lt;/Title&gt;.
     ''' </summary>
-    Private Function WriteToBackupFile(ByRef name_Renamed As String, ByRef value As String, Optional ByRef asCdata As Boolean = False) As Boolean
+    Private Function WriteToBackupFile(ByRef elementName As String, ByRef value As String, Optional ByRef asCdata As Boolean = False) As Boolean
         Dim result As Boolean = True
         If asCdata Then
             Dim newvalue As String
             newvalue = Replace(value, vbCrLf, "&CrLf;")
-            m_xmlContent = m_xmlContent & "<" & name_Renamed & "><![CDATA[" & newvalue & "]]></" & name_Renamed & ">" & vbCrLf
+            m_xmlContent = m_xmlContent & "<" & elementName & "><![CDATA[" & newvalue & "]]></" & elementName & ">" & vbCrLf
         Else
-            m_xmlContent = m_xmlContent & "<" & name_Renamed & ">" & value & "</" & name_Renamed & ">" & vbCrLf
+            m_xmlContent = m_xmlContent & "<" & elementName & ">" & value & "</" & elementName & ">" & vbCrLf
         End If
 
         Return result
@@ -1204,7 +1204,7 @@ errHandler:
         HandleMouseMove(lblActiveHotKeys.Name)
     End Sub
 
-    Private Sub frmInvokingTheEditor_MouseMove1(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles frmInvokingTheEditor.MouseMove
+    Private Sub frmInvokingTheEditor_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles frmInvokingTheEditor.MouseMove
         HandleMouseMove(frmInvokingTheEditor.Name)
     End Sub
 

@@ -9,25 +9,25 @@ Module MyGlobals
     Public Const m_friendlyName As String = "Quick Text Hotkeys"
 
     Public Function ConvertToKeystroke(ByVal mySavedKeystroke As String) As HookLibrary.KeyStroke
-        Dim knew As New HookLibrary.KeyStroke
+        Dim keystroke As New HookLibrary.KeyStroke
         ' Break out the properties of the keystroke being saved
-        knew.Alt = False
-        knew.Ctrl = False
-        knew.Shift = False
+        keystroke.Alt = False
+        keystroke.Ctrl = False
+        keystroke.Shift = False
         ' Each prefix is checked on its own, so the order of modifiers in the saved text does not
         ' matter.
         If mySavedKeystroke.Contains("Alt-") Then
-            knew.Alt = True
+            keystroke.Alt = True
             mySavedKeystroke = mySavedKeystroke.Replace("Alt-", "")
         End If
 
         If mySavedKeystroke.Contains("Ctrl-") Then
-            knew.Ctrl = True
+            keystroke.Ctrl = True
             mySavedKeystroke = mySavedKeystroke.Replace("Ctrl-", "")
         End If
 
         If mySavedKeystroke.Contains("Shift-") Then
-            knew.Shift = True
+            keystroke.Shift = True
             mySavedKeystroke = mySavedKeystroke.Replace("Shift-", "")
         End If
 
@@ -35,10 +35,10 @@ Module MyGlobals
         ' will return the value of the enumerated key code
         Dim KC As New KeysConverter
         ' For "Ctrl-Shift-F5", only "F5" is left here, which converts to the Keys.F5 value.
-        knew.KeyCode = CInt(KC.ConvertFromString(mySavedKeystroke))
+        keystroke.KeyCode = CInt(KC.ConvertFromString(mySavedKeystroke))
 
 
-        Return knew
+        Return keystroke
     End Function
 
 End Module
