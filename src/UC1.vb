@@ -238,7 +238,7 @@ errHandler:
 
         ' Row 0 is the grid header, so a positive row is also the entry's registry index. This
         ' holds because FillGrid adds entry a as row a.
-        Dim rowNum As Integer = CInt(grdHotkeys.Row)
+        Dim rowNum As Integer = grdHotkeys.Row
         Dim oldValue As String
 
         ' Validation to allow user to edit only if grdHotkeys contains >= 1 row
@@ -289,36 +289,35 @@ errHandler:
 
                 ' For each value retrieved and inserted by the user in the Edit Hotkey window (plus defaults not inserted),
                 ' rewrite the value retrieved from the newly added value (edited value) in the retrieved path
-                Dim editedValue As Integer = rowNum
                 oldValue = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefTitle, "")
-                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefTitle & editedValue, oldValue)
+                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefTitle & rowNum, oldValue)
 
                 oldValue = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefTextToInsert, "")
-                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefTextToInsert & editedValue, oldValue)
+                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefTextToInsert & rowNum, oldValue)
 
                 oldValue = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefRTFToInsert, "")
-                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefRTFToInsert & editedValue, oldValue)
+                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefRTFToInsert & rowNum, oldValue)
 
                 oldValue = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefFontFamily, "")
-                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefFontFamily & editedValue, oldValue)
+                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefFontFamily & rowNum, oldValue)
 
                 oldValue = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefFontSize, "")
-                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefFontSize & editedValue, oldValue)
+                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefFontSize & rowNum, oldValue)
 
                 oldValue = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefFontStyle, "")
-                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefFontStyle & editedValue, oldValue)
+                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefFontStyle & rowNum, oldValue)
 
                 oldValue = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefFontColor, "")
-                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefFontColor & editedValue, oldValue)
+                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefFontColor & rowNum, oldValue)
 
                 oldValue = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefPlacementWanted, "Current Position")
-                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefPlacementWanted & editedValue, oldValue)
+                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefPlacementWanted & rowNum, oldValue)
 
                 oldValue = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefToolbarButtonWanted, "False")
-                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefToolbarButtonWanted & editedValue, oldValue)
+                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefToolbarButtonWanted & rowNum, oldValue)
 
                 oldValue = GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefHotkeyKeystroke, "F5")
-                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefHotkeyKeystroke & editedValue, oldValue)
+                SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefHotkeyKeystroke & rowNum, oldValue)
                 FillGrid()
             End If
         End If
@@ -522,7 +521,6 @@ errHandler:
         ' A default of -1 means no count has ever been stored. That first-run case seeds
         ' HotkeyAvailable, HotkeyCount and Debug with defaults.
         Dim numRows As Integer = CType(GetSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefHotkeyCount, "-1"), Integer)
-        Dim numChoice As Integer
         If numRows = -1 Then
             SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefHotkeyAvailable, CStr(0))
             SaveSetting(YSUtil_GetAppTitle, "QuickTextHotkeys", m_prefHotkeyCount, CStr(0))
@@ -530,10 +528,8 @@ errHandler:
             numRows = 0
         End If
 
-        numChoice = 6
         lblActiveHotKeys.Text = m_txtActiveHotkeys & CStr(numRows)
 
-        numChoice = 10
         FillGrid()
 
         ' Retrieves the values for tabPage2 and puts into respective cboControls (See help file)
@@ -1029,7 +1025,7 @@ errHandler:
         m_xmlContent = m_xmlContent & "</QuickTextHotkeysSettings>" & vbCrLf
         backupFilename = SaveAs(YSUtil_GetUserDefaultFolder(False) & "QuickTextHotkeys.xml")
         If backupFilename <> "" Then
-            Dim res As Boolean = WriteToXMLFile(backupFilename, m_xmlContent)
+            WriteToXMLFile(backupFilename, m_xmlContent)
         End If
     End Sub
 
@@ -1038,7 +1034,6 @@ errHandler:
     ''' "Bob" with asCdata becomes &lt;Title&gt;&lt;![CDATA[Hi&amp;CrLf;Bob]]&gt;&lt;/Title&gt;.
     ''' </summary>
     Private Function WriteToBackupFile(ByRef elementName As String, ByRef value As String, Optional ByRef asCdata As Boolean = False) As Boolean
-        Dim result As Boolean = True
         If asCdata Then
             Dim newvalue As String
             newvalue = Replace(value, vbCrLf, "&CrLf;")
@@ -1047,7 +1042,7 @@ errHandler:
             m_xmlContent = m_xmlContent & "<" & elementName & ">" & value & "</" & elementName & ">" & vbCrLf
         End If
 
-        Return result
+        Return True
     End Function
 
     Private Function WriteToXMLFile(ByRef fullPathName As String, ByRef xmlContent As String) As Boolean
