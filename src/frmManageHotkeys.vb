@@ -111,9 +111,7 @@ ErrHandler:
                                         & CStr(lastLineNumber) _
                                         & " Reason: " _
                                         & Err.Description
-        Dim reply As MsgBoxStyle
-        reply = MsgBoxStyle.OkOnly
-        YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.frmManagerHotKeys.cmdChooseHotkeys")
+        YSUtil_MsgBox(errMsg, MsgBoxStyle.OkOnly, "QuickTextHotkeys.frmManagerHotKeys.cmdChooseHotkeys")
     End Sub
 
     Private Sub frmManageHotkeys_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -299,9 +297,7 @@ ErrHandler:
                                         & CStr(lastLineNumber) _
                                         & "  Reason: " _
                                         & Err.Description
-        Dim reply As MsgBoxStyle
-        reply = MsgBoxStyle.OkOnly
-        YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.frmManageKeys.FormLoad")
+        YSUtil_MsgBox(errMsg, MsgBoxStyle.OkOnly, "QuickTextHotkeys.frmManageKeys.FormLoad")
     End Sub
 
     Private Sub frmManageHotkeys_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -412,7 +408,7 @@ ErrHandler:
         lastLineNumber = 14
 
         If m_hotkeyKeystroke IsNot Nothing AndAlso (preHotKeystring <> m_hotkeyKeystroke.ToString()) Then
-            MsgBox(YSUtil_GetHelpForControl(m_langStrings, 40), 0, YSUtil_GetHelpForControl(m_langStrings, 41))
+            MsgBox(YSUtil_GetHelpForControl(m_langStrings, 40), MsgBoxStyle.OkOnly, YSUtil_GetHelpForControl(m_langStrings, 41))
 
         End If
 
@@ -423,9 +419,7 @@ ErrHandler:
                                         & CStr(lastLineNumber) _
                                         & " Reason: " _
                                         & Err.Description
-        Dim reply As MsgBoxStyle
-        reply = MsgBoxStyle.OkOnly
-        YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.frmManageHotkeys.cmdOK")
+        YSUtil_MsgBox(errMsg, MsgBoxStyle.OkOnly, "QuickTextHotkeys.frmManageHotkeys.cmdOK")
 
     End Sub
 
@@ -530,9 +524,7 @@ ErrHandler:
 ErrHandler:
         Dim errMsg As String = "Error occurred.  Reason: " _
                                 & Err.Description
-        Dim reply As MsgBoxStyle
-        reply = MsgBoxStyle.OkOnly
-        YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.frmManageHotkeys.CmdFont")
+        YSUtil_MsgBox(errMsg, MsgBoxStyle.OkOnly, "QuickTextHotkeys.frmManageHotkeys.CmdFont")
     End Sub
 
     Private Sub c1CmdBold_Click(sender As Object, e As ClickEventArgs) Handles c1CmdBold.Click
@@ -573,9 +565,7 @@ ErrHandler:
 ErrHandler:
         Dim errMsg As String = "Error occurred.  Reason: " _
                                 & Err.Description
-        Dim reply As MsgBoxStyle
-        reply = MsgBoxStyle.OkOnly
-        YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.CmdItalic")
+        YSUtil_MsgBox(errMsg, MsgBoxStyle.OkOnly, "QuickTextHotkeys.CmdItalic")
     End Sub
 
     Private Sub c1CmdItalic_Click(sender As Object, e As ClickEventArgs) Handles c1CmdItalic.Click
@@ -611,9 +601,7 @@ ErrHandler:
 ErrHandler:
         Dim errMsg As String = "Error occurred.  Reason: " _
                                 & Err.Description
-        Dim reply As MsgBoxStyle
-        reply = MsgBoxStyle.OkOnly
-        YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.CmdItalic")
+        YSUtil_MsgBox(errMsg, MsgBoxStyle.OkOnly, "QuickTextHotkeys.CmdItalic")
     End Sub
 
     Private Sub c1CmdUnderline_Click(sender As Object, e As ClickEventArgs) Handles c1CmdUnderline.Click
@@ -649,9 +637,7 @@ ErrHandler:
 ErrHandler:
         Dim errMsg As String = "Error occurred.  Reason: " _
                                 & Err.Description
-        Dim reply As MsgBoxStyle
-        reply = MsgBoxStyle.OkOnly
-        YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.CmdUnderline")
+        YSUtil_MsgBox(errMsg, MsgBoxStyle.OkOnly, "QuickTextHotkeys.CmdUnderline")
     End Sub
 
     Private Sub c1CmdStrikeOut_Click(sender As Object, e As ClickEventArgs) Handles c1CmdStrikeOut.Click
@@ -686,9 +672,7 @@ ErrHandler:
 ErrHandler:
         Dim errMsg As String = "Error occurred.  Reason: " _
                                 & Err.Description
-        Dim reply As MsgBoxStyle
-        reply = MsgBoxStyle.OkOnly
-        YSUtil_MsgBox(errMsg, reply, "QuickTextHotkeys.CmdStrikeOut")
+        YSUtil_MsgBox(errMsg, MsgBoxStyle.OkOnly, "QuickTextHotkeys.CmdStrikeOut")
     End Sub
 
     Private Sub c1CmdSelectAll_Click(sender As Object, e As ClickEventArgs) Handles c1CmdSelectAll.Click
@@ -748,7 +732,7 @@ ErrHandler:
 
     Private Sub frmManageHotkeys_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim KeyAscii As Short = CShort(Asc(eventArgs.KeyChar))
-        If KeyAscii = 27 Then
+        If KeyAscii = Keys.Escape Then
             ' KeyPreview is set on the form, so Escape reaches this handler even when a child
             ' control has focus. It takes the same path as Cancel, including the title write.
             cmdCancel_Click(cmdCancel, New System.EventArgs())
