@@ -353,13 +353,7 @@ ErrHandler:
         lastLineNumber = 6
 
         'Save the user's quick text
-        Dim rtfText As String = ""
-
-        Dim g As Integer
-
-        For g = 1 To Me.rtfTextToInsert.Rtf.Length
-            rtfText = rtfText & CStr(Me.rtfTextToInsert.Rtf.Chars(g - 1))
-        Next
+        Dim rtfText As String = Me.rtfTextToInsert.Rtf
 
         ' With cleared formatting the RTF setting is blanked, so the next load falls back to the
         ' plain-text setting and the default Calibri 11 black preview.
@@ -465,7 +459,6 @@ ErrHandler:
         End If
 
         fntStyle = CType(0, System.Drawing.FontStyle)
-        fntStyle = CType(0, System.Drawing.FontStyle)
         strFontStyle = GetSetting(YSUtil_GetAppTitle(), "QuickTextHotkeys", m_prefFontStyle, "0")
 
         If strFontStyle = "" Or strFontStyle = "0" Then
@@ -530,14 +523,11 @@ ErrHandler:
     Private Sub c1CmdBold_Click(sender As Object, e As ClickEventArgs) Handles c1CmdBold.Click
         On Error GoTo ErrHandler
 
-        ' A RichTextBox returns Nothing here when the selection mixes fonts; the FontFamily access
+        ' A RichTextBox returns Nothing here when the selection mixes fonts; the Style access
         ' below then raises and the handler reports it.
         Dim previousFont As Font = Me.rtfTextToInsert.SelectionFont
-        Dim i_font As System.Drawing.FontFamily
         Dim fnt As System.Drawing.Font
         Dim f_style As System.Drawing.FontStyle
-
-        i_font = previousFont.FontFamily
 
         ' The check makes + and - act as setting and clearing one flag bit. Example: Bold Or
         ' Italic is 3; minus Bold (1) gives 2, Italic only. Adding when the bit is already set
@@ -572,11 +562,8 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         Dim previousFont As Font = Me.rtfTextToInsert.SelectionFont
-        Dim i_font As System.Drawing.FontFamily
         Dim fnt As System.Drawing.Font
         Dim f_style As System.Drawing.FontStyle
-
-        i_font = previousFont.FontFamily
 
         If (previousFont.Style And System.Drawing.FontStyle.Italic) = 0 Then
             f_style = previousFont.Style
@@ -608,11 +595,8 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         Dim previousFont As Font = Me.rtfTextToInsert.SelectionFont
-        Dim i_font As System.Drawing.FontFamily
         Dim fnt As System.Drawing.Font
         Dim f_style As System.Drawing.FontStyle
-
-        i_font = previousFont.FontFamily
 
         If (previousFont.Style And System.Drawing.FontStyle.Underline) = 0 Then
             f_style = previousFont.Style
@@ -644,11 +628,8 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         Dim previousFont As Font = Me.rtfTextToInsert.SelectionFont
-        Dim i_font As System.Drawing.FontFamily
         Dim fnt As System.Drawing.Font
         Dim f_style As System.Drawing.FontStyle
-
-        i_font = previousFont.FontFamily
 
         If (previousFont.Style And System.Drawing.FontStyle.Strikeout) = 0 Then
             f_style = previousFont.Style
